@@ -9,15 +9,6 @@ Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
 #Region "Variablen und DLL-Import"
-
-    Private Declare Function ExtractIcon Lib "shell32.dll" Alias "ExtractIconA" (ByVal hInst As Integer, ByVal lpszExeFileName As String, ByVal nIconIndex As Integer) As Integer
-    <DllImport("shell32", EntryPoint:="#62", CharSet:=CharSet.Unicode)> _
-    Public Shared Function PickIconDlg(ByVal ptrHandle As IntPtr, _
-    ByVal sFile As System.Text.StringBuilder, _
-    ByVal buffer As Integer, _
-    ByRef iIndex As Integer) As Integer
-    End Function
-
 #End Region
 
 

@@ -1,0 +1,3 @@
+Public Class CustomTabControl
+    Inherits TabControl
+End Class

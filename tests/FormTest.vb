@@ -1,0 +1,52 @@
+''' <summary>
+''' Each test starts Form1 in a folder of its own, with a fresh copy of velveRen.ini, and answers the
+''' dialogs the program opens. The registry is the fresh seed that tests/run hands to the whole run.
+''' </summary>
+Public MustInherit Class FormTest
+    Implements IDisposable
+
+    Protected ReadOnly Dir As String = IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())
+    Protected Form As velveRen.Form1
+
+    Protected Sub New()
+        IO.Directory.CreateDirectory(Dir)
+        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "velveRen.ini"), Ini)
+        Environment.CurrentDirectory = Dir
+    End Sub
+
+    Protected ReadOnly Property Ini As String
+        Get
+            Return IO.Path.Combine(Dir, "velveRen.ini")
+        End Get
+    End Property
+
+    Protected Function Start() As velveRen.Form1
+        Form = New velveRen.Form1()
+        Form.Show()
+        Return Form
+    End Function
+
+    ''' <summary>Runs action, answers the dialog it opens with result and returns the dialog's title (Nothing when none opened).</summary>
+    Protected Function Answer(ByVal result As DialogResult, ByVal action As Action) As String
+        Dim title As String = Nothing
+        Using timer As New Timer With {.Interval = 50}
+            AddHandler timer.Tick, Sub()
+                                       For Each open As Form In Application.OpenForms
+                                           If open.Modal Then
+                                               title = open.Text
+                                               open.DialogResult = result
+                                               timer.Stop()
+                                               Exit For
+                                           End If
+                                       Next
+                                   End Sub
+            timer.Start()
+            action()
+        End Using
+        Return title
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Form IsNot Nothing Then Form.Close()
+    End Sub
+End Class
