@@ -302,6 +302,31 @@ Partial Public Class Form1
         myregistry.Close()
         ValidateKey()
     End Sub
+
+    Private Sub SetDefault_Click(sender As System.Object, e As System.EventArgs) Handles SetDefault.Click
+        Dim myregistry As RegistryKey
+        Dim KeyText As String
+        If ContextList.SelectedItems.Count = 0 Then
+            MsgBox("Bitte wählen Sie zuerst einen bestehenden Eintrag aus", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, "Eintrag auswählen")
+            Exit Sub
+        End If
+        KeyText = Replace(HiveLabel.Text, "Hkey_Classes_Root\", "", 1, -1, CompareMethod.Text)
+        ' The Shell key's default value names the default verb, which ValidateKey shows in bold.
+        myregistry = hkcr.OpenSubKey(KeyText, True)
+        myregistry.SetValue("", ContextList.SelectedItems(0).SubItems(1).Text)
+        myregistry.Close()
+        ValidateKey()
+    End Sub
+
+    Private Sub DelDefault_Click(sender As System.Object, e As System.EventArgs) Handles DelDefault.Click
+        Dim myregistry As RegistryKey
+        Dim KeyText As String
+        KeyText = Replace(HiveLabel.Text, "Hkey_Classes_Root\", "", 1, -1, CompareMethod.Text)
+        myregistry = hkcr.OpenSubKey(KeyText, True)
+        myregistry.DeleteValue("", False)
+        myregistry.Close()
+        ValidateKey()
+    End Sub
 #End Region
     Private Sub ExtHelp_Click(sender As System.Object, e As System.EventArgs) Handles ExtHelp.Click
         MsgBox("Geben Sie in das Feld die Dateierweiterung ein, deren Kontextmenü Sie anpassen möchten (z.B .mp3)" & vbCr & "Alternativ können Sie aus der Drop-Down-Liste auch einen Spezial-Ordner wählen, und dessen Kontextmenü bearbeiten.", MsgBoxStyle.OkOnly + MsgBoxStyle.Information, "Hilfe")

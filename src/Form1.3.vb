@@ -342,7 +342,7 @@ Partial Public Class Form1
     ' Eingabe validieren
     '************************************************************
 
-    Private Sub ContextExtName_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub ContextExtName_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ContextExtName.KeyDown
         If e.KeyCode = Keys.Return Then ValidateKey()
     End Sub
 
@@ -350,7 +350,7 @@ Partial Public Class Form1
     ' Buttons deaktivieren, wenn Eingabe geändert wird
     '************************************************************
 
-    Private Sub ContextExtName_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ContextExtName_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ContextExtName.TextChanged
         ' Any edit turns the buttons off, so they never act on a key that has not been checked
         ' since it changed.
         ContextExtName.StateActive.Back.Color1 = Color.White

@@ -8,7 +8,7 @@ Public Class StartTests
         Start()
 
         Assert.Equal({"Kontextmenü", "Arbeitsplatz", "Systemsteuerung", "Ordneroptionen"}, Form.ShellExt.TabPages.Cast(Of TabPage).Select(Function(p) p.Text))
-        Assert.Equal({"Eingabeaufforderung hier", "Im Explorer anzeigen", "Mit Editor öffnen"}, Form.ContextExamples.Items.Cast(Of String))
+        Assert.Equal({"Im Explorer anzeigen", "Mit Editor öffnen", "Ordnerliste speichern"}, Form.ContextExamples.Items.Cast(Of String))
         Assert.Equal("britetro.File", Registry.ClassesRoot.OpenSubKey(".lanverix").GetValue(""))
         Dim shell As RegistryKey = Registry.ClassesRoot.OpenSubKey("britetro.File\Shell")
         Assert.Equal(3, shell.SubKeyCount)
