@@ -251,6 +251,7 @@ Partial Public Class Form1
         Dim IniDaten As New IniReader(Environment.CurrentDirectory & "\velveRen.ini")
         With IniDaten
             .Section = "FolderTemplate"
+            fTemplateCombo.Items.Clear()
             Dim file() As String
             Dim fileType As String
 

@@ -395,6 +395,15 @@ Partial Public Class Form1
             RootKey = Replace(Pfad, "HKEY_CURRENT_CONFIG\", "")
         End If
 
+        If Typ1.Checked = True Then
+            regValKind = Microsoft.Win32.RegistryValueKind.String
+        ElseIf Typ2.Checked = True Then
+            regValKind = Microsoft.Win32.RegistryValueKind.DWord
+        Else
+            MsgBox("Bitte geben Sie einen Datentyp für den neuen Eintrag an (Zeichenfolge oder Dword)", MsgBoxStyle.Exclamation, "Fehler")
+            Exit Sub
+        End If
+
         hklm = My.Computer.Registry.LocalMachine
         Dim temp As RegistryKey
         temp = hklm.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\" & Titel, True)
@@ -409,14 +418,6 @@ Partial Public Class Form1
         temp = hklm.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\" & Titel & "\" & Beschreibung, True)
         If temp Is Nothing Then
             temp = hklm.CreateSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\" & Titel & "\" & Beschreibung)
-        End If
-        If Typ1.Checked = True Then
-            regValKind = Microsoft.Win32.RegistryValueKind.String
-        ElseIf Typ2.Checked = True Then
-            regValKind = Microsoft.Win32.RegistryValueKind.DWord
-        Else
-            MsgBox("Bitte geben Sie einen Datentyp für den neuen Eintrag an (Zeichenfolge oder Dword)", MsgBoxStyle.Exclamation, "Fehler")
-            Exit Sub
         End If
         ' With DWord these texts must be decimal numbers in Int32 range, or SetValue throws.
         temp.SetValue("CheckedValue", RegValOn, regValKind)
@@ -499,5 +500,29 @@ Partial Public Class Form1
                 End If
             End If
         Next
+    End Sub
+
+    Private Sub AddFoldTemplate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AddFoldTemplate.Click
+        Dim IniDaten As New Org.Mentalis.Files.IniReader(Environment.CurrentDirectory & "\velveRen.ini")
+        Dim upper As Integer = 0
+        Dim Typ As String = ""
+        If Beschreibung.Text = "" Then Exit Sub
+
+        If Typ1.Checked = True Then
+            Typ = "REG_SZ"
+        ElseIf Typ2.Checked = True Then
+            Typ = "REG_DWORD"
+        End If
+
+        ' The "f" entries are read up to the first gap, so the next one goes there.
+        IniDaten.Section = "FolderTemplate"
+        Do While IniDaten.ReadString("f" & upper) <> ""
+            upper += 1
+        Loop
+
+        ' The same eight "$$" fields that OnFormloadFolder splits.
+        IniDaten.Write("FolderTemplate", "f" & upper, Rubrik.Text & "$$" & Beschreibung.Text & "$$" & Standardwert.Text & "$$" & RegValOn.Text & "$$" & RegValOff.Text & "$$" & KeyBox.Text & "$$" & RegEintrag.Text & "$$" & Typ)
+
+        OnFormloadFolder()
     End Sub
 End Class

@@ -20,22 +20,28 @@ Public MustInherit Class FormTest
         End Get
     End Property
 
-    Protected Function Start() As velveRen.Form1
+    ''' <summary>Starts Form1 and shows the tab whose buttons the test clicks, as a user must.</summary>
+    Protected Function Start(Optional ByVal tab As Integer = 0) As velveRen.Form1
         Form = New velveRen.Form1()
         Form.Show()
+        Form.ShellExt.SelectedIndex = tab
         Return Form
     End Function
 
     ''' <summary>Runs action, answers the dialog it opens with result and returns the dialog's title (Nothing when none opened).</summary>
     Protected Function Answer(ByVal result As DialogResult, ByVal action As Action) As String
+        Return Answer(action, Sub(dialog) dialog.DialogResult = result)
+    End Function
+
+    Protected Function Answer(ByVal action As Action, ByVal respond As Action(Of Form)) As String
         Dim title As String = Nothing
         Using timer As New Timer With {.Interval = 50}
             AddHandler timer.Tick, Sub()
                                        For Each open As Form In Application.OpenForms
                                            If open.Modal Then
-                                               title = open.Text
-                                               open.DialogResult = result
                                                timer.Stop()
+                                               title = open.Text
+                                               respond(open)
                                                Exit For
                                            End If
                                        Next
