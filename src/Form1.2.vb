@@ -31,6 +31,7 @@ Partial Public Class Form1
         Dim obj As System.Security.AccessControl.RegistrySecurity = New System.Security.AccessControl.RegistrySecurity()
         Dim OwnerStr As String = ""
         ContextList.Items.Clear()
+        NewContextKey.Text = ""
         StrContent = ContextExtName.Text()
         If StrContent = "" Then Exit Sub
         'Der Punkt muss in der Erweiterung in jedem Fall als erstes Zeichen vorhanden sein - egal, was der Aufruf später damit anfängt

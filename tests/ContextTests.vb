@@ -102,6 +102,11 @@ Public Class ContextTests
         Assert.Null(TxtShell.OpenSubKey("Alt"))
         Assert.Equal("Neu", TxtShell.OpenSubKey("Neu").GetValue(""))
         Assert.Equal("neu.exe", TxtShell.OpenSubKey("Neu\Command").GetValue(""))
+
+        Form.NewContextName.Text = "Nochmal"
+        Assert.Equal("Eintrag auswählen", Answer(DialogResult.OK, AddressOf Form.ContextChange.PerformClick))
+        Assert.Equal("Neu", TxtShell.OpenSubKey("Neu").GetValue(""))
+        Assert.Null(TxtShell.OpenSubKey("Nochmal"))
     End Sub
 
     <Fact>
