@@ -104,6 +104,7 @@ Partial Public Class Form1
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
+            Exit Sub
         End Try
         ContextExtName.StateActive.Back.Color1 = Color.LightGreen
         clsID = key.GetValue("")
@@ -131,9 +132,9 @@ Partial Public Class Form1
                 End If
                 key = hkcr.OpenSubKey(clsID & "\Shell", True)
                 If key Is Nothing Then
-                    key = hkcr.OpenSubKey(StrContent, True)
+                    key = hkcr.CreateSubKey(clsID)
                     key.CreateSubKey("Shell")
-                    key = hkcr.OpenSubKey(StrContent & "\Shell", True)
+                    key = hkcr.OpenSubKey(clsID & "\Shell", True)
                 End If
             Catch ex As Exception
                 key = hkcr.OpenSubKey(clsID, True)
@@ -280,6 +281,7 @@ Partial Public Class Form1
 
         KeyText = Replace(HiveLabel.Text, "Hkey_Classes_Root\", "", 1, -1, CompareMethod.Text)
         myregistry = hkcr.OpenSubKey(KeyText & "\" & OldVal, True)
+        Dim OldName As String = myregistry.GetValue("", OldVal)
         ' The display name goes into the old key's default value before any rename, so it moves
         ' along with the key.
         myregistry.SetValue("", NewVal)
@@ -291,9 +293,9 @@ Partial Public Class Form1
 
         End If
         myregistry = hkcr.OpenSubKey(KeyText, True)
-        ' Registry names ignore case, so a change of case alone is not renamed; only the values
-        ' are refreshed.
-        If LCase(OldVal) = LCase(NewVal) Then
+        ' Registry names ignore case. A name that matches the key or the old display name, apart
+        ' from case, renames nothing; only the values are refreshed.
+        If LCase(OldVal) = LCase(NewVal) Or LCase(OldName) = LCase(NewVal) Then
             ValidateKey()
             Exit Sub
         End If

@@ -616,8 +616,8 @@ Partial Public Class Form1
                 CLSID = hkcr.CreateSubKey("CLSID\{B83455AE-D3DE-492a-8FE0-0EA053B" & ClassID_Neu + 1 & "}\Shell\Open")
                 CLSID = hkcr.CreateSubKey("CLSID\{B83455AE-D3DE-492a-8FE0-0EA053B" & ClassID_Neu + 1 & "}\Shell\Open\Command")
                 ' If the instance class above is absent, an existing folder is opened through
-                ' Explorer with /e:. Any other target is stored as the command itself.
-                CLSID.SetValue("", "Explorer.exe /e:" & Zielpfad, Microsoft.Win32.RegistryValueKind.String)
+                ' Explorer with /e,. Any other target is stored as the command itself.
+                CLSID.SetValue("", "Explorer.exe /e," & Zielpfad, Microsoft.Win32.RegistryValueKind.String)
             Else
                 CLSID = hkcr.CreateSubKey("CLSID\{B83455AE-D3DE-492a-8FE0-0EA053B" & ClassID_Neu + 1 & "}\Shell")
                 CLSID = hkcr.CreateSubKey("CLSID\{B83455AE-D3DE-492a-8FE0-0EA053B" & ClassID_Neu + 1 & "}\Shell\Open")

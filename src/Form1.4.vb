@@ -206,7 +206,7 @@ Partial Public Class Form1
                 SubK = hkcr.CreateSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & CStr(LastReg + 1) & "}\Shell\Open\Command")
                 ' Existing folders are opened in Explorer's tree view; any other location is
                 ' stored as the command itself.
-                SubK.SetValue("", "Explorer.exe /e:" & Standort, Microsoft.Win32.RegistryValueKind.String)
+                SubK.SetValue("", "Explorer.exe /e," & Standort, Microsoft.Win32.RegistryValueKind.String)
 
             Else
                 SubK = hkcr.CreateSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & CStr(LastReg + 1) & "}\Shell")

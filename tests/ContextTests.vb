@@ -57,6 +57,26 @@ Public Class ContextTests
     End Sub
 
     <Fact>
+    Public Sub ClassWithoutShellGetsShellUnderClass()
+        Registry.ClassesRoot.CreateSubKey(".ohne").SetValue("", "ohnefile")
+        Registry.ClassesRoot.CreateSubKey("ohnefile")
+        Start().ContextExtName.Text = "ohne"
+        Form.ValExt.PerformClick()
+
+        Assert.Equal("Hkey_Classes_Root\ohnefile\Shell", Form.HiveLabel.Text)
+        Assert.NotNull(Registry.ClassesRoot.OpenSubKey("ohnefile\Shell"))
+        Assert.Null(Registry.ClassesRoot.OpenSubKey(".ohne\Shell"))
+    End Sub
+
+    <Fact>
+    Public Sub KeyThatCannotBeOpenedGivesMessageOnly()
+        Start().ContextExtName.Text = New String("x"c, 300)
+
+        Assert.NotNull(Answer(DialogResult.OK, AddressOf Form.ValExt.PerformClick))
+        Assert.False(Form.ContextAdd.Enabled)
+    End Sub
+
+    <Fact>
     Public Sub EmptyFieldDoesNothing()
         OpenTxt()
         Form.ContextExtName.Text = ""
@@ -107,6 +127,19 @@ Public Class ContextTests
         Assert.Equal("Eintrag auswählen", Answer(DialogResult.OK, AddressOf Form.ContextChange.PerformClick))
         Assert.Equal("Neu", TxtShell.OpenSubKey("Neu").GetValue(""))
         Assert.Null(TxtShell.OpenSubKey("Nochmal"))
+    End Sub
+
+    <Fact>
+    Public Sub ChangeOfCommandAloneKeepsKeyOfNamedVerb()
+        Registry.ClassesRoot.CreateSubKey("txtfile\Shell\zeigen").SetValue("", "Anzeigen")
+        Registry.ClassesRoot.CreateSubKey("txtfile\Shell\zeigen\Command").SetValue("", "alt.exe")
+        OpenTxt()
+        Row("zeigen").Selected = True
+        Form.NewContextCommand.Text = "neu.exe"
+        Form.ContextChange.PerformClick()
+
+        Assert.Null(TxtShell.OpenSubKey("Anzeigen"))
+        Assert.Equal("neu.exe", TxtShell.OpenSubKey("zeigen\Command").GetValue(""))
     End Sub
 
     <Fact>

@@ -7,12 +7,24 @@ Public Class EntryTests
         Return Registry.ClassesRoot.OpenSubKey("CLSID\" & key)
     End Function
 
-    ''' <summary>Checks the keys every entry gets; the list stops at its first entry here (shell32), so the second one is numbered next to it.</summary>
+    ''' <summary>Checks the keys every entry gets; the list stops at its first entry here (shell32), so each later one is numbered next to it.</summary>
     Private Shared Sub AssertEntry(ByVal key As String, ByVal name As String, ByVal nameSpaceKey As String)
         Assert.Equal(name, Clsid(key).GetValue(""))
         Assert.Equal("shell32.dll,4", Clsid(key & "\DefaultIcon").GetValue(""))
         Assert.Equal(1879048432, Clsid(key & "\ShellFolder").GetValue("Attributes"))
         Assert.Equal(name, Registry.LocalMachine.OpenSubKey(Explorer & nameSpaceKey & "\NameSpace\" & key).GetValue(""))
+    End Sub
+
+    ''' <summary>Runs add while the folder-shortcut class has no default value, so an existing folder gets an Explorer command.</summary>
+    Private Shared Sub WithoutFolderShortcut(ByVal add As Action)
+        Dim shortcut As RegistryKey = Registry.ClassesRoot.OpenSubKey("CLSID\{0afaced1-e828-11d1-9187-b532f1e9575d}", True)
+        Dim name As Object = shortcut.GetValue("")
+        shortcut.DeleteValue("")
+        Try
+            add()
+        Finally
+            shortcut.SetValue("", name)
+        End Try
     End Sub
 
     <Fact>
@@ -31,6 +43,11 @@ Public Class EntryTests
         Dim command As RegistryKey = Clsid("{B83455AE-D3DE-492a-8FE0-0EA053B85278}\Shell\Open\Command")
         Assert.Equal(RegistryValueKind.ExpandString, command.GetValueKind(""))
         Assert.Equal("%windir%\notepad.exe", command.GetValue("", Nothing, RegistryValueOptions.DoNotExpandEnvironmentNames))
+
+        Form.MyCNameText.Text = "Explorer"
+        Form.MyCPfText.Text = Dir
+        WithoutFolderShortcut(AddressOf Form.MyCNew.PerformClick)
+        Assert.Equal("Explorer.exe /e," & Dir, Clsid("{B83455AE-D3DE-492a-8FE0-0EA053B85278}\Shell\Open\Command").GetValue(""))
     End Sub
 
     <Fact>
@@ -48,6 +65,11 @@ Public Class EntryTests
         Dim command As RegistryKey = Clsid("{98641F48-8C25-4936-BEE4-C2CE12985278}\Shell\Open\Command")
         Assert.Equal(RegistryValueKind.String, command.GetValueKind(""))
         Assert.Equal("notepad.exe", command.GetValue(""))
+
+        Form.CPanName.Text = "Explorer"
+        Form.CPanPath.Text = Dir
+        WithoutFolderShortcut(AddressOf Form.CpanNew.PerformClick)
+        Assert.Equal("Explorer.exe /e," & Dir, Clsid("{98641F48-8C25-4936-BEE4-C2CE12985278}\Shell\Open\Command").GetValue(""))
     End Sub
 
     <Fact>
