@@ -110,7 +110,7 @@ Partial Public Class Form1
         clsID = key.GetValue("")
         ' With no default value, or for one of these special keys, the verbs live under the key
         ' itself. Otherwise the default value names the key whose Shell subkey holds the menu.
-        If clsID = "" Or LCase(StrContent) = "folder" Or LCase(StrContent) = "directory" Or LCase(StrContent) = "clsid\{20d04fe0-3aea-1069-a2d8-08002b30309d}" Or LCase(StrContent) = "directory\background" Or LCase(StrContent) = "clsid\{645ff040-5081-101b-9f08-00aa002f954e}" Or LCase(StrContent) = "clsid\{208d2c60-3aea-1069-a2d7-08002b30309d}" Or LCase(StrContent) = "clsid\{450d8fba-ad25-11d0-98a8-0800361b1103}" Or LCase(StrContent) = "AllFilesystemObjects" Then
+        If clsID = "" Or LCase(StrContent) = "folder" Or LCase(StrContent) = "directory" Or LCase(StrContent) = "clsid\{20d04fe0-3aea-1069-a2d8-08002b30309d}" Or LCase(StrContent) = "directory\background" Or LCase(StrContent) = "clsid\{645ff040-5081-101b-9f08-00aa002f954e}" Or LCase(StrContent) = "clsid\{208d2c60-3aea-1069-a2d7-08002b30309d}" Or LCase(StrContent) = "clsid\{450d8fba-ad25-11d0-98a8-0800361b1103}" Or LCase(StrContent) = "allfilesystemobjects" Then
             Try
                 If RegistryOwnership.SetKeyRights(RegistryOwnership.BaseKeySelector.ClassesRoot, StrContent & "\Shell", OwnerStr) = False AndAlso OwnerStr <> "" Then
                 End If
@@ -160,6 +160,7 @@ Partial Public Class Form1
                 End If
                 Dim subKey2 As RegistryKey = key.OpenSubKey(SubKey, True)
                 Dim MenuName As String = subKey2.GetValue("")
+                subKey2.Close()
                 ' A verb with no default value shows its key name.
                 If MenuName = "" Then MenuName = SubKey
                 If RegistryOwnership.SetKeyRights(RegistryOwnership.BaseKeySelector.ClassesRoot, HiveKey & "\Shell\" & SubKey & "\Command", OwnerStr) = False AndAlso OwnerStr <> "" Then
@@ -176,6 +177,7 @@ Partial Public Class Form1
                 Catch ex As Exception
                     CommandKeyType = ""
                 End Try
+                myregistry.Close()
                 ' Verbs whose Command has no default value are not listed.
                 If myvalue <> "" Then
                     Dim itm As New ListViewItem

@@ -75,7 +75,7 @@ Partial Public Class Form1
 
             'Beispiele anzeigen
             For x = 0 To UBound(cTemplate, 2)
-                If UBound(cTemplate, 2) <> 0 Then
+                If cTemplate(0, x) <> "" Then
                     ContextExamples.Items.Add(cTemplate(0, x))
                 End If
             Next
@@ -187,7 +187,7 @@ Partial Public Class Form1
                         wertext = ""
                         Try
                             wertext = vSub.GetValue("CheckedValue").ToString
-                            WertTyp = vSub.GetValueKind("DefaultValue").ToString
+                            WertTyp = vSub.GetValueKind("CheckedValue").ToString
                             FolderTemplate(3, y + c) = wertext
 
                             If Not FolderTemplate(8, y + c) = "" Then FolderTemplate(8, y + c) = WertTyp
@@ -198,7 +198,7 @@ Partial Public Class Form1
 
                         Try
                             wertext = vSub.GetValue("UncheckedValue").ToString
-                            WertTyp = vSub.GetValueKind("DefaultValue").ToString
+                            WertTyp = vSub.GetValueKind("UncheckedValue").ToString
                             FolderTemplate(4, y + c) = wertext
 
                             If Not FolderTemplate(8, y + c) = "" Then FolderTemplate(8, y + c) = WertTyp
@@ -231,9 +231,11 @@ Partial Public Class Form1
 
                         End Try
                         wertext = ""
+                        vSub.Close()
 
 
                     Next
+                    sSub.Close()
 
                     ' After the loop y equals the number of subkeys, so c is where the next group
                     ' starts. A first group with 3 options puts the second one at column 3.
@@ -491,7 +493,7 @@ Partial Public Class Form1
 
     Private Sub MyComputerBrowser_Click(sender As System.Object, e As System.EventArgs) Handles MyComputerBrowser.Click
         Dim Browsedialog As Object = New FolderBrowserDialog()
-        Browsedialog.ShowDialog()
+        If Browsedialog.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         MyCPfText.Text = Browsedialog.SelectedPath 'Pfad in Textbox übernehmen
     End Sub

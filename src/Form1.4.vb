@@ -62,10 +62,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub CpanBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CpanBrowse.Click
-        ' SelectedPath is read even after a cancelled dialog, in which case the path box receives
-        ' the dialog's unchanged path.
+        ' A cancelled dialog leaves the path box as it is.
         Dim fbd As Object = New FolderBrowserDialog
-        fbd.ShowDialog()
+        If fbd.ShowDialog() <> DialogResult.OK Then Exit Sub
         CPanPath.Text = fbd.SelectedPath
     End Sub
 
