@@ -301,7 +301,7 @@ Partial Public Class Form1
             ValidateKey()
             Exit Sub
         End If
-        Dim rrk As New RenameRegisTryKey.RegisTryUtilities
+        Dim rrk As New RenameRegistryKey.RegistryUtilities
         ' The parent key is passed opened for writing, because the rename happens beneath it.
         rrk.RenameSubKey(myregistry, OldVal, NewVal)
         myregistry.Close()

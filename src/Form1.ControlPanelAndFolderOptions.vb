@@ -46,7 +46,7 @@ Partial Public Class Form1
         ' When the deleted entry was already the last one, nothing is renamed; if it was also the
         ' only one, the single template column is blanked so the list reads as empty.
         If cL < UBound(MyCompTemplate, 2) Then
-            Dim RegistryCls As New RenameRegisTryKey.RegisTryUtilities
+            Dim RegistryCls As New RenameRegistryKey.RegistryUtilities
             temp = hkcr.OpenSubKey("CLSID", True)
             RegistryCls.RenameSubKey(temp, MyCompTemplate(1, UBound(MyCompTemplate, 2)), MyCompTemplate(1, cL))
             ReDim MyCompTemplate(2, UBound(MyCompTemplate, 2) - 1)
@@ -254,7 +254,7 @@ Partial Public Class Form1
         temp.DeleteSubKeyTree(MyPanelTemplate(1, UBound(MyPanelTemplate, 2)))
 
         If cL < UBound(MyPanelTemplate, 2) Then
-            Dim RegistryCls As New RenameRegisTryKey.RegisTryUtilities
+            Dim RegistryCls As New RenameRegistryKey.RegistryUtilities
             temp = hkcr.OpenSubKey("CLSID", True)
             RegistryCls.RenameSubKey(temp, MyPanelTemplate(1, UBound(MyPanelTemplate, 2)), MyPanelTemplate(1, cL))
             ReDim MyPanelTemplate(2, UBound(MyPanelTemplate, 2) - 1)

@@ -1,9 +1,9 @@
-' Stand-in for the RenameRegisTryKey library: renames a registry key by copying it, with every value
+' Stand-in for the RenameRegistryKey library: renames a registry key by copying it, with every value
 ' (of its own kind, not expanded) and every subkey, under the new name and deleting the old tree.
 Imports Microsoft.Win32
 
-Namespace Global.RenameRegisTryKey
-    Public Class RegisTryUtilities
+Namespace Global.RenameRegistryKey
+    Public Class RegistryUtilities
         Public Function RenameSubKey(ByVal parentKey As RegistryKey, ByVal subKeyName As String, ByVal newSubKeyName As String) As Boolean
             Using source As RegistryKey = parentKey.OpenSubKey(subKeyName), target As RegistryKey = parentKey.CreateSubKey(newSubKeyName)
                 CopyKey(source, target)
