@@ -28,7 +28,6 @@ Partial Public Class Form1
         Dim key As RegistryKey
         Dim res As MsgBoxResult
         Dim CommandKeyType As String = ""
-        Dim obj As System.Security.AccessControl.RegistrySecurity = New System.Security.AccessControl.RegistrySecurity()
         Dim OwnerStr As String = ""
         ContextList.Items.Clear()
         NewContextKey.Text = ""
@@ -250,17 +249,11 @@ Partial Public Class Form1
 
     Private Sub ContextList_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ContextList.SelectedIndexChanged
         Dim selRows As ListView.SelectedListViewItemCollection = ContextList.SelectedItems
-        Dim MyCommand As String
-        Dim KeyName As String
-        Dim NewKey As String
         SetDefault.Enabled = True
         For Each row As ListViewItem In selRows
-            MyCommand = row.SubItems(2).Text
-            NewContextCommand.Text = MyCommand
-            KeyName = row.SubItems(0).Text
-            NewContextName.Text = KeyName
-            NewKey = row.SubItems(1).Text
-            NewContextKey.Text = NewKey
+            NewContextCommand.Text = row.SubItems(2).Text
+            NewContextName.Text = row.SubItems(0).Text
+            NewContextKey.Text = row.SubItems(1).Text
             If LCase(row.SubItems(3).Text) = "expandstring" Then
                 ExpandedSZ.Checked = True
             Else

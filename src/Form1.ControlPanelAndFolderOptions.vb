@@ -63,7 +63,7 @@ Partial Public Class Form1
 
     Private Sub CpanBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CpanBrowse.Click
         ' A cancelled dialog leaves the path box as it is.
-        Dim fbd As Object = New FolderBrowserDialog
+        Dim fbd As New FolderBrowserDialog
         If fbd.ShowDialog() <> DialogResult.OK Then Exit Sub
         CPanPath.Text = fbd.SelectedPath
     End Sub
@@ -76,15 +76,15 @@ Partial Public Class Form1
         If CPanPath.Text = "" Then
             ' The buffer is padded with null characters to MAX_PATH so PickIconDlg has room to
             ' write a longer chosen path back.
-            FilePath = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.System), CStr("shell32.dll")).PadRight(MAX_PATH, Char.MinValue)
+            FilePath = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.System), "shell32.dll").PadRight(MAX_PATH, vbNullChar)
         Else
             Dim defaultIcon As New System.IO.FileInfo(CPanPath.Text)
             If defaultIcon.Exists Then
                 ' Path.Combine returns the second argument unchanged when it is rooted, so an
                 ' absolute file path is used as is.
-                FilePath = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.System), CPanPath.Text).PadRight(MAX_PATH, Char.MinValue)
+                FilePath = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.System), CPanPath.Text).PadRight(MAX_PATH, vbNullChar)
             Else
-                FilePath = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.System), CStr("shell32.dll")).PadRight(MAX_PATH, Char.MinValue)
+                FilePath = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.System), "shell32.dll").PadRight(MAX_PATH, vbNullChar)
             End If
         End If
         Dim sb As New System.Text.StringBuilder(FilePath)
@@ -133,7 +133,7 @@ Partial Public Class Form1
         ' The fixed prefix ends with seven digits of the last group; the five-digit suffix
         ' completes the twelve hex digits a GUID needs there. The same key name is reused below
         ' and in the NameSpace key.
-        temp = SubK.CreateSubKey("{98641F48-8C25-4936-BEE4-C2CE129" & CStr(LastReg + 1) & "}")
+        temp = SubK.CreateSubKey("{98641F48-8C25-4936-BEE4-C2CE129" & LastReg + 1 & "}")
         temp.SetValue("", Titel, Microsoft.Win32.RegistryValueKind.String)
 
         SubK = temp.CreateSubKey("DefaultIcon")
@@ -151,7 +151,7 @@ Partial Public Class Form1
         SubK.SetValue("ThreadingModel", "Apartment", Microsoft.Win32.RegistryValueKind.String)
 
         SubK = RegKey.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\ControlPanel\NameSpace", True)
-        temp = SubK.CreateSubKey("{98641F48-8C25-4936-BEE4-C2CE129" & CStr(LastReg + 1) & "}")
+        temp = SubK.CreateSubKey("{98641F48-8C25-4936-BEE4-C2CE129" & LastReg + 1 & "}")
         temp.SetValue("", Titel, Microsoft.Win32.RegistryValueKind.String)
 
         Dim appKey As String
@@ -170,11 +170,11 @@ Partial Public Class Form1
             Dim Folder As New System.IO.DirectoryInfo(Standort)
             If Folder.Exists = False Then
                 ' InProcServer32 was created above, so opening it for writing finds the key.
-                SubK = hkcr.OpenSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & CStr(LastReg + 1) & "}\InProcServer32", True)
+                SubK = hkcr.OpenSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & LastReg + 1 & "}\InProcServer32", True)
                 SubK.SetValue("", "shell32.dll", Microsoft.Win32.RegistryValueKind.String)
-                SubK = hkcr.CreateSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & CStr(LastReg + 1) & "}\Shell")
-                SubK = hkcr.CreateSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & CStr(LastReg + 1) & "}\Shell\Open")
-                SubK = hkcr.CreateSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & CStr(LastReg + 1) & "}\Shell\Open\Command")
+                SubK = hkcr.CreateSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & LastReg + 1 & "}\Shell")
+                SubK = hkcr.CreateSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & LastReg + 1 & "}\Shell\Open")
+                SubK = hkcr.CreateSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & LastReg + 1 & "}\Shell\Open\Command")
                 ' ExpandString lets %variables% in the location be expanded when the command is
                 ' read; otherwise the text is stored literally.
                 If ExtendedS.Checked = True Then
@@ -185,32 +185,32 @@ Partial Public Class Form1
 
             Else
 
-                SubK = hkcr.OpenSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & CStr(LastReg + 1) & "}\InProcServer32", True)
+                SubK = hkcr.OpenSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & LastReg + 1 & "}\InProcServer32", True)
                 SubK.SetValue("", "shdocvw.dll", Microsoft.Win32.RegistryValueKind.String)
-                SubK = hkcr.CreateSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & CStr(LastReg + 1) & "}\Instance")
+                SubK = hkcr.CreateSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & LastReg + 1 & "}\Instance")
                 SubK.SetValue("CLSID", "{0AFACED1-E828-11D1-9187-B532F1E9575D}", Microsoft.Win32.RegistryValueKind.String)
-                SubK = hkcr.CreateSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & CStr(LastReg + 1) & "}\Instance\InitPropertyBag")
-                SubK.SetValue("Attributes", 17 + 4, Microsoft.Win32.RegistryValueKind.DWord)
+                SubK = hkcr.CreateSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & LastReg + 1 & "}\Instance\InitPropertyBag")
+                SubK.SetValue("Attributes", 21, Microsoft.Win32.RegistryValueKind.DWord)
                 SubK.SetValue("Target", Standort, Microsoft.Win32.RegistryValueKind.String)
 
             End If
 
         Else
-            SubK = hkcr.OpenSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & CStr(LastReg + 1) & "}\InProcServer32", True)
+            SubK = hkcr.OpenSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & LastReg + 1 & "}\InProcServer32", True)
             SubK.SetValue("", "shell32.dll", Microsoft.Win32.RegistryValueKind.String)
             Dim Folder As New System.IO.DirectoryInfo(Standort)
             If Folder.Exists = True Then
-                SubK = hkcr.CreateSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & CStr(LastReg + 1) & "}\Shell")
-                SubK = hkcr.CreateSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & CStr(LastReg + 1) & "}\Shell\Open")
-                SubK = hkcr.CreateSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & CStr(LastReg + 1) & "}\Shell\Open\Command")
+                SubK = hkcr.CreateSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & LastReg + 1 & "}\Shell")
+                SubK = hkcr.CreateSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & LastReg + 1 & "}\Shell\Open")
+                SubK = hkcr.CreateSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & LastReg + 1 & "}\Shell\Open\Command")
                 ' Existing folders are opened in Explorer's tree view; any other location is
                 ' stored as the command itself.
                 SubK.SetValue("", "Explorer.exe /e," & Standort, Microsoft.Win32.RegistryValueKind.String)
 
             Else
-                SubK = hkcr.CreateSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & CStr(LastReg + 1) & "}\Shell")
-                SubK = hkcr.CreateSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & CStr(LastReg + 1) & "}\Shell\Open")
-                SubK = hkcr.CreateSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & CStr(LastReg + 1) & "}\Shell\Open\Command")
+                SubK = hkcr.CreateSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & LastReg + 1 & "}\Shell")
+                SubK = hkcr.CreateSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & LastReg + 1 & "}\Shell\Open")
+                SubK = hkcr.CreateSubKey("CLSID\{98641F48-8C25-4936-BEE4-C2CE129" & LastReg + 1 & "}\Shell\Open\Command")
                 SubK.SetValue("", Standort, Microsoft.Win32.RegistryValueKind.String)
 
             End If

@@ -454,15 +454,15 @@ Partial Public Class Form1
         If MyCPfText.Text = "" Then
             ' The padding with null characters gives the StringBuilder room for MAX_PATH
             ' characters, which is the buffer size handed to the dialog.
-            iLookup = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.System), "shell32.dll").PadRight(MAX_PATH, Chr(0))
+            iLookup = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.System), "shell32.dll").PadRight(MAX_PATH, vbNullChar)
         Else
             Dim file As New FileInfo(MyCPfText.Text)
             If file.Exists = True Then
                 ' An absolute path in the text box replaces the system folder, because
                 ' Path.Combine returns the second path when it is rooted.
-                iLookup = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.System), MyCPfText.Text).PadRight(MAX_PATH, Chr(0))
+                iLookup = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.System), MyCPfText.Text).PadRight(MAX_PATH, vbNullChar)
             Else
-                iLookup = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.System), "shell32.dll").PadRight(MAX_PATH, Chr(0))
+                iLookup = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.System), "shell32.dll").PadRight(MAX_PATH, vbNullChar)
             End If
 
         End If
@@ -492,7 +492,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub MyComputerBrowser_Click(sender As System.Object, e As System.EventArgs) Handles MyComputerBrowser.Click
-        Dim Browsedialog As Object = New FolderBrowserDialog()
+        Dim Browsedialog As New FolderBrowserDialog()
         If Browsedialog.ShowDialog() <> DialogResult.OK Then Exit Sub
 
         MyCPfText.Text = Browsedialog.SelectedPath 'Pfad in Textbox übernehmen
