@@ -22,7 +22,7 @@ Partial Public Class Form1
         Dim HiveKey As String
         Dim MyKeys As String()
         Dim SubKey As String
-        Dim clsID As String
+        Dim fileClass As String
         Dim StrContent As String
         Dim myregistry As RegistryKey
         Dim key As RegistryKey
@@ -59,14 +59,14 @@ Partial Public Class Form1
                             keyname = StrContent
                         End If
                         hkcr.CreateSubKey(keyname)
-                        Dim articleKey As RegistryKey = hkcr.OpenSubKey(keyname, True)
-                        articleKey.CreateSubKey("DefaultIcon")
+                        Dim extKey As RegistryKey = hkcr.OpenSubKey(keyname, True)
+                        extKey.CreateSubKey("DefaultIcon")
                         ' Only the presence of NeverShowExt matters, so an empty string is
                         ' written.
-                        articleKey.SetValue("NeverShowExt", "", RegistryValueKind.String)
-                        articleKey.SetValue("", keyname)
-                        articleKey.Close()
-                        articleKey = hkcr.OpenSubKey(keyname & "\DefaultIcon", True)
+                        extKey.SetValue("NeverShowExt", "", RegistryValueKind.String)
+                        extKey.SetValue("", keyname)
+                        extKey.Close()
+                        extKey = hkcr.OpenSubKey(keyname & "\DefaultIcon", True)
 
                         ' The path is padded with null characters to MAX_PATH, so the dialog can
                         ' write a longer path back into the StringBuilder, whose capacity is given
@@ -84,7 +84,7 @@ Partial Public Class Form1
                         Else
                             str = sb.ToString() & "," & iIndex.ToString()
                         End If
-                        articleKey.SetValue("", str)
+                        extKey.SetValue("", str)
                         StrContent = keyname
                         ContextExtName.Text = keyname
                         key = hkcr.OpenSubKey(StrContent, True)
@@ -106,10 +106,10 @@ Partial Public Class Form1
             Exit Sub
         End Try
         ContextExtName.StateActive.Back.Color1 = Color.LightGreen
-        clsID = key.GetValue("")
+        fileClass = key.GetValue("")
         ' With no default value, or for one of these special keys, the verbs live under the key
         ' itself. Otherwise the default value names the key whose Shell subkey holds the menu.
-        If clsID = "" Or LCase(StrContent) = "folder" Or LCase(StrContent) = "directory" Or LCase(StrContent) = "clsid\{20d04fe0-3aea-1069-a2d8-08002b30309d}" Or LCase(StrContent) = "directory\background" Or LCase(StrContent) = "clsid\{645ff040-5081-101b-9f08-00aa002f954e}" Or LCase(StrContent) = "clsid\{208d2c60-3aea-1069-a2d7-08002b30309d}" Or LCase(StrContent) = "clsid\{450d8fba-ad25-11d0-98a8-0800361b1103}" Or LCase(StrContent) = "allfilesystemobjects" Then
+        If fileClass = "" Or LCase(StrContent) = "folder" Or LCase(StrContent) = "directory" Or LCase(StrContent) = "clsid\{20d04fe0-3aea-1069-a2d8-08002b30309d}" Or LCase(StrContent) = "directory\background" Or LCase(StrContent) = "clsid\{645ff040-5081-101b-9f08-00aa002f954e}" Or LCase(StrContent) = "clsid\{208d2c60-3aea-1069-a2d7-08002b30309d}" Or LCase(StrContent) = "clsid\{450d8fba-ad25-11d0-98a8-0800361b1103}" Or LCase(StrContent) = "allfilesystemobjects" Then
             Try
                 If RegistryOwnership.SetKeyRights(RegistryOwnership.BaseKeySelector.ClassesRoot, StrContent & "\Shell", OwnerStr) = False AndAlso OwnerStr <> "" Then
                 End If
@@ -127,20 +127,20 @@ Partial Public Class Form1
             HiveKey = StrContent
         Else
             Try
-                If RegistryOwnership.SetKeyRights(RegistryOwnership.BaseKeySelector.ClassesRoot, clsID & "\Shell", OwnerStr) = False AndAlso OwnerStr <> "" Then
+                If RegistryOwnership.SetKeyRights(RegistryOwnership.BaseKeySelector.ClassesRoot, fileClass & "\Shell", OwnerStr) = False AndAlso OwnerStr <> "" Then
                 End If
-                key = hkcr.OpenSubKey(clsID & "\Shell", True)
+                key = hkcr.OpenSubKey(fileClass & "\Shell", True)
                 If key Is Nothing Then
-                    key = hkcr.CreateSubKey(clsID)
+                    key = hkcr.CreateSubKey(fileClass)
                     key.CreateSubKey("Shell")
-                    key = hkcr.OpenSubKey(clsID & "\Shell", True)
+                    key = hkcr.OpenSubKey(fileClass & "\Shell", True)
                 End If
             Catch ex As Exception
-                key = hkcr.OpenSubKey(clsID, True)
+                key = hkcr.OpenSubKey(fileClass, True)
                 key.CreateSubKey("Shell")
-                key = hkcr.OpenSubKey(clsID & "\Shell", True)
+                key = hkcr.OpenSubKey(fileClass & "\Shell", True)
             End Try
-            HiveKey = clsID
+            HiveKey = fileClass
         End If
         ' Remove, Add and Change rebuild the registry path from this label by stripping the
         ' "Hkey_Classes_Root\" prefix, so the label text must stay exactly this path.

@@ -26,9 +26,9 @@ Partial Public Class Form1
             ' An entry matches only when both title and location agree, so two entries with the
             ' same title stay apart.
             If (Titel = MyCompTemplate(0, i)) And (Standort = MyCompTemplate(2, i)) Then
-                Dim ErrAnswer As MsgBoxResult
-                ErrAnswer = MsgBox("Soll der Eintrag '" & MyCompTemplate(0, i) & "' gelöscht werden?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Eintrag löschen")
-                If ErrAnswer = MsgBoxResult.No Then
+                Dim Answer As MsgBoxResult
+                Answer = MsgBox("Soll der Eintrag '" & MyCompTemplate(0, i) & "' gelöscht werden?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Eintrag löschen")
+                If Answer = MsgBoxResult.No Then
                     Exit Sub
                 Else
                     temp = hkcr.OpenSubKey("CLSID", True)
@@ -78,8 +78,8 @@ Partial Public Class Form1
             ' write a longer chosen path back.
             FilePath = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.System), "shell32.dll").PadRight(MAX_PATH, vbNullChar)
         Else
-            Dim defaultIcon As New System.IO.FileInfo(CPanPath.Text)
-            If defaultIcon.Exists Then
+            Dim file As New System.IO.FileInfo(CPanPath.Text)
+            If file.Exists Then
                 ' Path.Combine returns the second argument unchanged when it is rooted, so an
                 ' absolute file path is used as is.
                 FilePath = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.System), CPanPath.Text).PadRight(MAX_PATH, vbNullChar)
@@ -107,8 +107,8 @@ Partial Public Class Form1
         Titel = CPanName.Text
         Dim Standort As String
         Standort = CPanPath.Text
-        Dim Icon As String
-        Icon = CPanIcon.Text
+        Dim Symbolpfad As String
+        Symbolpfad = CPanIcon.Text
         Dim RegKey As RegistryKey
 
         RegKey = My.Computer.Registry.LocalMachine
@@ -137,10 +137,10 @@ Partial Public Class Form1
         temp.SetValue("", Titel, Microsoft.Win32.RegistryValueKind.String)
 
         SubK = temp.CreateSubKey("DefaultIcon")
-        If Icon = "" Then
+        If Symbolpfad = "" Then
             SubK.SetValue("", "shell32.dll,4", Microsoft.Win32.RegistryValueKind.String)
         Else
-            SubK.SetValue("", Icon, Microsoft.Win32.RegistryValueKind.String)
+            SubK.SetValue("", Symbolpfad, Microsoft.Win32.RegistryValueKind.String)
         End If
 
 
@@ -154,19 +154,19 @@ Partial Public Class Form1
         temp = SubK.CreateSubKey("{98641F48-8C25-4936-BEE4-C2CE129" & LastReg + 1 & "}")
         temp.SetValue("", Titel, Microsoft.Win32.RegistryValueKind.String)
 
-        Dim appKey As String
+        Dim Erg As String
 
         Try
             SubK = hkcr.OpenSubKey("CLSID\{0afaced1-e828-11d1-9187-b532f1e9575d}", True)
-            appKey = SubK.GetValue("")
+            Erg = SubK.GetValue("")
         Catch ex As Exception
-            appKey = ""
+            Erg = ""
         End Try
 
 
         ' A readable default value under this CLSID selects the shdocvw.dll route for existing
         ' folders; without it every entry gets a shell32.dll server plus an open command.
-        If appKey <> "" Then
+        If Erg <> "" Then
             Dim Folder As New System.IO.DirectoryInfo(Standort)
             If Folder.Exists = False Then
                 ' InProcServer32 was created above, so opening it for writing finds the key.
@@ -239,9 +239,9 @@ Partial Public Class Form1
         Dim cL As Integer
         For i = 0 To UBound(MyPanelTemplate, 2)
             If (Titel = MyPanelTemplate(0, i)) And (Standort = MyPanelTemplate(2, i)) Then
-                Dim ErrAnswer As MsgBoxResult
-                ErrAnswer = MsgBox("Soll der Eintrag '" & MyPanelTemplate(0, i) & "' gelöscht werden?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Eintrag löschen")
-                If ErrAnswer = MsgBoxResult.No Then
+                Dim Answer As MsgBoxResult
+                Answer = MsgBox("Soll der Eintrag '" & MyPanelTemplate(0, i) & "' gelöscht werden?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Eintrag löschen")
+                If Answer = MsgBoxResult.No Then
                     Exit Sub
                 Else
                     temp = hkcr.OpenSubKey("CLSID", True)
@@ -439,9 +439,9 @@ Partial Public Class Form1
         ' category subtree is removed. With both empty nothing is deleted and the tree is just
         ' reloaded.
         If Not Me.Beschreibung.Text = "" Then
-            Dim ErrAnswer As MsgBoxResult
-            ErrAnswer = MsgBox("Soll der Eintrag '" & Beschreibung.Text & "' aus der Rubrik '" & Rubrik.Text & "' gelöscht werden?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Eintrag löschen?")
-            If ErrAnswer = MsgBoxResult.No Then
+            Dim Answer As MsgBoxResult
+            Answer = MsgBox("Soll der Eintrag '" & Beschreibung.Text & "' aus der Rubrik '" & Rubrik.Text & "' gelöscht werden?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Eintrag löschen?")
+            If Answer = MsgBoxResult.No Then
                 Exit Sub
             Else
                 Dim temp As RegistryKey
@@ -450,9 +450,9 @@ Partial Public Class Form1
                 temp.Close()
             End If
         ElseIf Beschreibung.Text = "" And Not Rubrik.Text = "" Then
-            Dim ErrAnswer As MsgBoxResult
-            ErrAnswer = MsgBox("Soll die Rubrik '" & Rubrik.Text & "' gelöscht werden?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Rubrik löschen?")
-            If ErrAnswer = MsgBoxResult.No Then
+            Dim Answer As MsgBoxResult
+            Answer = MsgBox("Soll die Rubrik '" & Rubrik.Text & "' gelöscht werden?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Rubrik löschen?")
+            If Answer = MsgBoxResult.No Then
                 Exit Sub
             Else
                 Dim temp As RegistryKey

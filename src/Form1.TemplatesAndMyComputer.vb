@@ -25,7 +25,7 @@ Partial Public Class Form1
         Dim IniDaten As New IniReader(Environment.CurrentDirectory & "\velveRen.ini")
         With IniDaten
             .Section = "ContextTemplateRoot"
-            Dim file, cOut As String
+            Dim commandText, cOut As String
             Dim x As Integer = 0
             Dim c As Integer = 0
 
@@ -43,12 +43,12 @@ Partial Public Class Form1
                     Exit Do
                 End If
 
-                file = .ReadString("ContextTemplateDetails", cOut)
+                commandText = .ReadString("ContextTemplateDetails", cOut)
                 ' Preserve can only resize the last dimension, so each template is a column: row 0
                 ' name, row 1 command, row 2 the expand flag.
                 ReDim Preserve cTemplate(2, x)
                 cTemplate(0, x) = cOut
-                cTemplate(1, x) = file
+                cTemplate(1, x) = commandText
                 x += 1
             Loop
 
@@ -65,10 +65,10 @@ Partial Public Class Form1
                     Exit Do
                 End If
 
-                file = .ReadString("ContextTemplateDetails", cOut)
+                commandText = .ReadString("ContextTemplateDetails", cOut)
                 ReDim Preserve cTemplate(2, x + c)
                 cTemplate(0, x + c) = cOut
-                cTemplate(1, x + c) = file
+                cTemplate(1, x + c) = commandText
                 cTemplate(2, x + c) = "1"
                 c += 1
             Loop
@@ -129,10 +129,10 @@ Partial Public Class Form1
         FolderTree.Nodes.Clear()
 
         Dim x, c, y As Integer
-        Dim WarunterText, wertext, WertTyp As String
+        Dim OwnerStr, wertext, WertTyp As String
         hklm = My.Computer.Registry.LocalMachine
-        Dim neustSub As RegistryKey = hklm.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced", True)
-        Dim nameskey As String() = neustSub.GetSubKeyNames
+        Dim advancedKey As RegistryKey = hklm.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced", True)
+        Dim nameskey As String() = advancedKey.GetSubKeyNames
         If nameskey(0) = "" Then Exit Sub
         Dim N1 As TreeNode
         Dim N2 As TreeNode
@@ -149,14 +149,14 @@ Partial Public Class Form1
                     N1.Text = nameskey(x)
                     FolderTree.Nodes.Add(N1)
 
-                    WarunterText = ""
+                    OwnerStr = ""
                     ' Rights are set before the subkey is opened for writing. A message is shown
                     ' only when the call fails and returns text.
-                    If Not RegistryOwnership.SetKeyRights(RegistryOwnership.BaseKeySelector.HKEY_LOCAL_MACHINE, "SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\" & nameskey(x), WarunterText) AndAlso WarunterText <> "" Then
-                        MsgBox(WarunterText)
+                    If Not RegistryOwnership.SetKeyRights(RegistryOwnership.BaseKeySelector.HKEY_LOCAL_MACHINE, "SOFTWARE\Microsoft\Windows\CurrentVersion\Explorer\Advanced\" & nameskey(x), OwnerStr) AndAlso OwnerStr <> "" Then
+                        MsgBox(OwnerStr)
                     End If
 
-                    Dim sSub As RegistryKey = neustSub.OpenSubKey(nameskey(x), True)
+                    Dim sSub As RegistryKey = advancedKey.OpenSubKey(nameskey(x), True)
                     Dim nameskey2 As String() = sSub.GetSubKeyNames
 
                     For y = 0 To UBound(nameskey2)
@@ -254,36 +254,36 @@ Partial Public Class Form1
         With IniDaten
             .Section = "FolderTemplate"
             fTemplateCombo.Items.Clear()
-            Dim file() As String
-            Dim fileType As String
+            Dim fields() As String
+            Dim fLine As String
 
             Dim c2 As Integer = 0
 
 
             Do
                 Try
-                    fileType = .ReadString("f" & c2)
+                    fLine = .ReadString("f" & c2)
                 Catch exErr As Exception
                     Exit Do
                 End Try
 
-                If fileType = "" Then
+                If fLine = "" Then
                     Exit Do
                 End If
 
                 ' Each "f" value must split into at least eight "$$" fields. Field 1 is the name
                 ' shown in the combo box.
-                file = Split(fileType, "$$")
+                fields = Split(fLine, "$$")
 
                 ReDim Preserve fTemplate(7, c2)
-                fTemplate(0, c2) = file(0)
-                fTemplate(1, c2) = file(1)
-                fTemplate(2, c2) = file(2)
-                fTemplate(3, c2) = file(3)
-                fTemplate(4, c2) = file(4)
-                fTemplate(5, c2) = file(5)
-                fTemplate(6, c2) = file(6)
-                fTemplate(7, c2) = file(7)
+                fTemplate(0, c2) = fields(0)
+                fTemplate(1, c2) = fields(1)
+                fTemplate(2, c2) = fields(2)
+                fTemplate(3, c2) = fields(3)
+                fTemplate(4, c2) = fields(4)
+                fTemplate(5, c2) = fields(5)
+                fTemplate(6, c2) = fields(6)
+                fTemplate(7, c2) = fields(7)
 
                 fTemplateCombo.Items.Add(fTemplate(1, c2))
 
@@ -448,36 +448,36 @@ Partial Public Class Form1
 
     Private Sub MyComputerIc_Click(sender As System.Object, e As System.EventArgs) Handles MyComputerIc.Click
         Dim iIndex As Integer = 0
-        Dim iLookup As String
+        Dim FilePath As String
 
 
         If MyCPfText.Text = "" Then
             ' The padding with null characters gives the StringBuilder room for MAX_PATH
             ' characters, which is the buffer size handed to the dialog.
-            iLookup = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.System), "shell32.dll").PadRight(MAX_PATH, vbNullChar)
+            FilePath = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.System), "shell32.dll").PadRight(MAX_PATH, vbNullChar)
         Else
             Dim file As New FileInfo(MyCPfText.Text)
             If file.Exists = True Then
                 ' An absolute path in the text box replaces the system folder, because
                 ' Path.Combine returns the second path when it is rooted.
-                iLookup = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.System), MyCPfText.Text).PadRight(MAX_PATH, vbNullChar)
+                FilePath = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.System), MyCPfText.Text).PadRight(MAX_PATH, vbNullChar)
             Else
-                iLookup = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.System), "shell32.dll").PadRight(MAX_PATH, vbNullChar)
+                FilePath = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.System), "shell32.dll").PadRight(MAX_PATH, vbNullChar)
             End If
 
         End If
 
-        Dim struct As System.Text.StringBuilder = New System.Text.StringBuilder(iLookup)
+        Dim sb As System.Text.StringBuilder = New System.Text.StringBuilder(FilePath)
 
         ' Show the dialog
-        Dim dwReturnValue As Integer = PickIconDlg(Me.Handle, struct, MAX_PATH, iIndex)
+        Dim dwReturnValue As Integer = PickIconDlg(Me.Handle, sb, MAX_PATH, iIndex)
 
         ' Return value will be 0 if cancelled
         If dwReturnValue = 0 Then
             Exit Sub
         End If
 
-        Dim strPath As String = struct.ToString
+        Dim strPath As String = sb.ToString
 
         Dim ipIconResource As IntPtr = New IntPtr(ExtractIcon(0, strPath, iIndex))
 
@@ -487,7 +487,7 @@ Partial Public Class Form1
         iaSystemIcon = System.Drawing.Icon.FromHandle(ipIconResource)
 
         ' Stored as "file,index", the format the DefaultIcon value takes.
-        MyCIcText.Text = struct.ToString & "," & iIndex.ToString
+        MyCIcText.Text = sb.ToString & "," & iIndex.ToString
 
     End Sub
 
